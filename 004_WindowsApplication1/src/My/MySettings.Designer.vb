@@ -45,3 +45,19 @@ Namespace My
         End Property
     End Class
 End Namespace
+
+Namespace My
+
+    ''' <summary>
+    ''' My.Settings: the one shared MySettings instance.
+    ''' </summary>
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+    Friend Module MySettingsProperty
+
+        Friend ReadOnly Property Settings() As MySettings
+            Get
+                Return MySettings.Default
+            End Get
+        End Property
+    End Module
+End Namespace
