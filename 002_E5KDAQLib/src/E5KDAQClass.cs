@@ -79,5 +79,9 @@ namespace E5KDAQLib
 		[DispId(46)]
 		[MethodImpl(MethodImplOptions.InternalCall | MethodImplOptions.PreserveSig)]
 		public virtual extern void ReadStreamData(ref short DataBuffer);
+
+		public virtual extern event _DE5KDAQEvents_OnErrorEventHandler OnError;
+
+		public virtual extern event _DE5KDAQEvents_OnEventArrivedEventHandler OnEventArrived;
 	}
 }
