@@ -22,5 +22,10 @@ namespace AxE5KDAQLib {
             _DE5KDAQEvents_OnErrorEvent _DE5KDAQEvents_OnErrorEvent = new _DE5KDAQEvents_OnErrorEvent(errorCode, errorMsg);
             parent.RaiseOnOnError(parent, _DE5KDAQEvents_OnErrorEvent);
         }
+
+        public virtual void OnEventArrived(short eventType) {
+            _DE5KDAQEvents_OnEventArrivedEvent _DE5KDAQEvents_OnEventArrivedEvent = new _DE5KDAQEvents_OnEventArrivedEvent(eventType);
+            parent.RaiseOnOnEventArrived(parent, _DE5KDAQEvents_OnEventArrivedEvent);
+        }
     }
 }
