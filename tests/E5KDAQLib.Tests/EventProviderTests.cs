@@ -65,5 +65,8 @@ public class EventProviderTests
         Assert.Equal(new[] { 2, 3 }, control.Sinks.Keys);
         control.Sinks[2].OnError(7, "busy");
         Assert.Equal(new[] { "second 7 busy" }, received);
+
+        ((IDisposable)events).Dispose();
+        Assert.Empty(control.Sinks);
     }
 }
