@@ -64,7 +64,7 @@ Module E5KDAQ
     'E5KITEMDEVCFG
     <StructLayoutAttribute(LayoutKind.Sequential)> Public Class E5K_DEVICE_INFO
         ''' <summary>
-        ''' Passed ByRef to E5K_SearchModules. No constructor is needed because the class holds no
+        ''' Passed In/Out to E5K_SearchModules. No constructor is needed because the class holds no
         ''' arrays.
         ''' </summary>
         Public dev_id As Short
@@ -360,7 +360,7 @@ Module E5KDAQ
     ''' </summary>
     Public Declare Function WaitForMultipleObjects Lib "Kernel32.DLL" (ByVal nCount As Integer, ByVal lpHandles As Integer(), ByVal bWaitAll As Integer, ByVal dwMilliseconds As Integer) As Integer
     Public Declare Function WaitForSingleObject Lib "Kernel32.DLL" (ByVal hHandle As Integer, ByVal dwMilliseconds As Integer) As Integer
-    Public Declare Function CloseHandle Lib "Kernel32.Dll" Alias "CloseHandle" (ByRef hObject As Integer) As Long
+    Public Declare Function CloseHandle Lib "Kernel32.Dll" Alias "CloseHandle" (ByVal hObject As Integer) As Boolean
     ''' <summary>
     ''' Passing 0 for Attr and lpName gives an unnamed mutex. A nonzero bInitial makes the calling
     ''' thread its owner at once, and only the owning thread can release it.
@@ -370,12 +370,12 @@ Module E5KDAQ
 
     ''' <summary>
     ''' The object must be pinnable. GCHandle.Alloc with Pinned throws ArgumentException for objects
-    ''' holding non-blittable data.
+    ''' holding non-blittable data. The address stays valid until the caller frees hnd, once the
+    ''' native code is done with it.
     ''' </summary>
-    Function GetVarPtr(ByVal e As Object) As Integer
-        Dim hnd As GCHandle = GCHandle.Alloc(e, GCHandleType.Pinned)
+    Function GetVarPtr(ByVal e As Object, ByRef hnd As GCHandle) As Integer
+        hnd = GCHandle.Alloc(e, GCHandleType.Pinned)
         Dim ptr As Integer = hnd.AddrOfPinnedObject().ToInt32()
-        hnd.Free()
         Return ptr
     End Function
     
@@ -386,7 +386,7 @@ Module E5KDAQ
     ''' null-terminated single-byte text.
     ''' </summary>
     Public Declare Function E5K_OpenModuleIP Lib "E5KDAQ.dll" (ByVal IP As [String], ByVal ConnectTimeout As Integer,  ByVal  TxTimeout As Integer,ByVal rxTimeout As Integer) As Integer
-    Public Declare Function E5K_OpenModuleCOM Lib "E5KDAQ.dll" (ByVal devid As Integer, ByVal comport As Integer, ByVal RxTotalTimeOut As Long, ByVal RxTimeoutInterval As Long, ByVal BaudRate As Long, ByVal ChksumCRC As Byte) As Integer
+    Public Declare Function E5K_OpenModuleCOM Lib "E5KDAQ.dll" (ByVal devid As Integer, ByVal comport As Integer, ByVal RxTotalTimeOut As Integer, ByVal RxTimeoutInterval As Integer, ByVal BaudRate As Integer, ByVal ChksumCRC As Byte) As Integer
 
 
     Public Declare Function E5K_CloseModules Lib "E5KDAQ.dll" () As Short
@@ -402,7 +402,7 @@ Module E5KDAQ
     Public Declare Function E5K_SetModuleConfig Lib "E5KDAQ.dll" (ByVal id As Short, <[In](), Out()> ByVal MC As MODULE_CONFIG) As Short
     Public Declare Function E5K_VerifyPassWord Lib "E5KDAQ.dll" (ByVal id As Short, ByVal PassWord As String, ByVal length As Short) As Short
     Public Declare Function E5K_ChangePassWord Lib "E5KDAQ.dll" (ByVal id As Short, ByVal OldPassword As String, ByVal Oldlength As Short, ByVal NewPassword As String, ByVal Newlength As Short) As Short
-    Public Declare Function E5K_SearchModules Lib "E5KDAQ.dll" (ByRef pd As E5K_DEVICE_INFO, ByVal interface_type As Short) As Short
+    Public Declare Function E5K_SearchModules Lib "E5KDAQ.dll" (<[In](), Out()> ByVal pd As E5K_DEVICE_INFO, ByVal interface_type As Short) As Short
     Public Declare Function E5K_GetLastErrorCode Lib "E5KDAQ.dll" () As Short
     ''' <summary>
     ''' The DLL writes into the StringBuilder's buffer, whose size is its Capacity. Capacity must be
@@ -422,18 +422,18 @@ Module E5KDAQ
     Public Declare Function E5K_StopStreamEvent Lib "E5KDAQ.dll" (ByVal RIP As String) As Short
     Public Declare Function E5K_ReadStreamEventData Lib "E5KDAQ.dll" (<[In](), Out()> ByVal mio As STREAM_EVENT_INFO) As Short
     'Send Request and Wait for Response
-    Public Declare Function E5K_SendASCRequestAndWaitResponse Lib "E5KDAQ.dll" (ByVal id As Short, ByVal asccmd As String, ByVal response As String, ByVal rxbuffersize As Short) As Short
+    Public Declare Function E5K_SendASCRequestAndWaitResponse Lib "E5KDAQ.dll" (ByVal id As Short, ByVal asccmd As String, <[In](), Out()> ByVal response As StringBuilder, ByVal rxbuffersize As Short) As Short
 
     'Cyclic Redundancy Check
     Public Declare Function E5K_GetCRC Lib "E5KDAQ.dll" (ByRef xData As Byte, ByVal xLen As Short, ByRef crc As Short) As Short
     'Modbus communication
-    Public Declare Function E5K_WriteModBusDiscrete Lib "E5KDAQ.dll" (ByVal id As Short, ByVal startaddr As Short, ByVal counts As Short, ByVal Discrete As Byte) As Short
-    Public Declare Function E5K_WriteModBusRegister Lib "E5KDAQ.dll" (ByVal id As Short, ByVal startaddr As Short, ByVal counts As Short, ByVal regs As Short) As Short
-    Public Declare Function E5K_ReadModBusRegister Lib "E5KDAQ.dll" (ByVal id As Short, ByVal startaddr As Short, ByVal counts As Short, ByVal regs As Short) As Short
-    Public Declare Function E5K_ReadModBusDiscrete Lib "E5KDAQ.dll" (ByVal id As Short, ByVal startaddr As Short, ByVal counts As Short, ByVal Discrete As Byte) As Short
+    Public Declare Function E5K_WriteModBusDiscrete Lib "E5KDAQ.dll" (ByVal id As Short, ByVal startaddr As Short, ByVal counts As Short, ByRef Discrete As Byte) As Short
+    Public Declare Function E5K_WriteModBusRegister Lib "E5KDAQ.dll" (ByVal id As Short, ByVal startaddr As Short, ByVal counts As Short, ByRef regs As Short) As Short
+    Public Declare Function E5K_ReadModBusRegister Lib "E5KDAQ.dll" (ByVal id As Short, ByVal startaddr As Short, ByVal counts As Short, ByRef regs As Short) As Short
+    Public Declare Function E5K_ReadModBusDiscrete Lib "E5KDAQ.dll" (ByVal id As Short, ByVal startaddr As Short, ByVal counts As Short, ByRef Discrete As Byte) As Short
     Public Declare Function E5K_SendHEXRequestAndWaitResponse Lib "E5KDAQ.dll" (ByVal id As Short, ByRef Txdata As Byte, ByVal Txlen As Short, ByRef Rxdata As Byte, ByRef Rxlen As Short, ByVal RxBufsize As Short) As Short
     Public Declare Function E5K_SetModBusResponseDelay Lib "E5KDAQ.dll" (ByVal delaymsec As Short) As Short
-    Public Declare Function E5K_CalculateCRC16 Lib "E5KDAQ.dll" (ByVal bData As Byte, ByVal wLen As Short, ByRef wCRC As Short) As Short
+    Public Declare Function E5K_CalculateCRC16 Lib "E5KDAQ.dll" (ByRef bData As Byte, ByVal wLen As Short, ByRef wCRC As Short) As Short
 
     'Digital Input / Output Functions
     Public Declare Function E5K_ReadDIOActiveLevel Lib "E5KDAQ.dll" (ByVal id As Short, ByRef DIActiveval As Byte, ByRef DOActiveval As Byte) As Short
@@ -459,7 +459,7 @@ Module E5KDAQ
     Public Declare Function E5K_StartDOPulse Lib "E5KDAQ.dll" (ByVal id As Short, ByVal Dochn As Short, ByVal Pulses As Short) As Short
     Public Declare Function E5K_ReadDOPulseWidth Lib "E5KDAQ.dll" (ByVal id As Short, ByVal Dochn As Short, ByRef highInterval As Short, ByRef LowInterval As Short) As Short
     Public Declare Function E5K_StopDOPulse Lib "E5KDAQ.dll" (ByVal id As Short, ByVal Dochn As Short) As Short
-    Public Declare Function E5K_ReadDOPulseCount Lib "E5KDAQ.dll" (ByVal id As Short, ByVal Dochn As Short, ByVal counts As Short) As Short
+    Public Declare Function E5K_ReadDOPulseCount Lib "E5KDAQ.dll" (ByVal id As Short, ByVal Dochn As Short, ByRef counts As Short) As Short
     'Digital Output PowerOn Value
     Public Declare Function E5K_ReadDOPowerOnValue Lib "E5KDAQ.dll" (ByVal id As Short, ByRef Dopoweron As Integer) As Short
     Public Declare Function E5K_SetDOPowerOnValue Lib "E5KDAQ.dll" (ByVal id As Short, ByVal Dopoweron As Integer) As Short
@@ -514,7 +514,7 @@ Module E5KDAQ
 
     Public Declare Function COMM_ReadASCII Lib "E5KDAQ.dll" (ByVal ComPortNumber As Short, ByRef pBuf As Byte, ByVal buflen As Short) As Short
     Public Declare Function COMM_Read Lib "E5KDAQ.dll" (ByVal ComPortNumber As Short, ByRef pBuf As Byte, ByVal buflen As Short) As Short
-    Public Declare Function COMM_Open Lib "E5KDAQ.dll" (ByVal ComPortNumber As Short, ByVal BaudRate As Short, ByVal Timeout As Short, ByVal rxTimeout As Short) As Short
+    Public Declare Function COMM_Open Lib "E5KDAQ.dll" (ByVal ComPortNumber As Short, ByVal BaudRate As Integer, ByVal Timeout As Short, ByVal rxTimeout As Short) As Short
     Public Declare Function COMM_ClearRX Lib "E5KDAQ.dll" (ByVal ComPortNumber As Short) As Short
     Public Declare Function COMM_SetRxTimeOutInterval Lib "E5KDAQ.dll" (ByVal ComPortNumber As Short, ByVal ReadTimeout As Short) As Short
     Public Declare Function COMM_Write Lib "E5KDAQ.dll" (ByVal ComPortNumber As Short, ByRef pBuf As Byte, ByVal buflen As Short) As Short
