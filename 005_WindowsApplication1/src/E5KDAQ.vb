@@ -304,7 +304,7 @@ Module E5KDAQ
 
 
     <DllImport("E5KDAQ.dll", EntryPoint:="E5K_SearchModules")> _
-    Public Function E5K_SearchModules(ByRef pd As E5K_DEVICE_INFO, ByVal interface_type As Short) As Short
+    Public Function E5K_SearchModules(<[In](), Out()> ByVal pd As E5K_DEVICE_INFO, ByVal interface_type As Short) As Short
     End Function
     ''pd:用來搜尋模組
     ''interface_type:搜尋時所使用的通道類型
@@ -357,7 +357,7 @@ Module E5KDAQ
     Public Function E5K_StopStreamInterrupt(ByVal id As Short) As Short
     End Function
     <DllImport("E5KDAQ.dll", EntryPoint:="E5K_SendASCRequestAndWaitResponse")> _
-    Public Function E5K_SendASCRequestAndWaitResponse(ByVal id As Short, ByVal asccmd As String, ByVal response As String, ByVal rxbuffersize As Short) As Short
+    Public Function E5K_SendASCRequestAndWaitResponse(ByVal id As Short, ByVal asccmd As String, <[In](), Out()> ByVal response As StringBuilder, ByVal rxbuffersize As Short) As Short
     End Function
 
     ''' <summary>
@@ -368,7 +368,7 @@ Module E5KDAQ
     End Function
     ''通用函數，為自主開發的寫入寫出模式
     <DllImport("E5KDAQ.dll", EntryPoint:="E5K_WriteModBusDiscrete")> _
-    Public Function E5K_WriteModBusDiscrete(ByVal id As Short, ByVal startaddr As Short, ByVal counts As Short, ByVal Discrete As Byte) As Short
+    Public Function E5K_WriteModBusDiscrete(ByVal id As Short, ByVal startaddr As Short, ByVal counts As Short, ByRef Discrete As Byte) As Short
     End Function
     ''為通用函數，寫入到 DC 或線圈。
     ''id:設定模組ID 請務必對該變數傳入值（傳入值為已經開啟通道模組的ID）  
@@ -376,7 +376,7 @@ Module E5KDAQ
     ''counts:需要寫入的數值
     ''Discrete:需寫入緩衝區的地址
     <DllImport("E5KDAQ.dll", EntryPoint:="E5K_WriteModBusRegister")> _
-    Public Function E5K_WriteModBusRegister(ByVal id As Short, ByVal startaddr As Short, ByVal counts As Short, ByVal regs As Short) As Short
+    Public Function E5K_WriteModBusRegister(ByVal id As Short, ByVal startaddr As Short, ByVal counts As Short, ByRef regs As Short) As Short
     End Function
     ''為通用函數，寫入到 IR 或 HR
     ''id:設定模組ID 請務必對該變數傳入值（傳入值為已經開啟通道模組的ID）  
@@ -384,7 +384,7 @@ Module E5KDAQ
     ''counts:需要寫入的數值
     ''regs:需寫入緩衝區的地址
     <DllImport("E5KDAQ.dll", EntryPoint:="E5K_ReadModBusRegister")> _
-    Public Function E5K_ReadModBusRegister(ByVal id As Short, ByVal startaddr As Short, ByVal counts As Short, ByVal regs As Short) As Short
+    Public Function E5K_ReadModBusRegister(ByVal id As Short, ByVal startaddr As Short, ByVal counts As Short, ByRef regs As Short) As Short
     End Function
     ''為通用函數，可以讀取 IR 或 HR 的資料。
     ''id:設定模組ID 請務必對該變數傳入值（傳入值為已經開啟通道模組的ID）  
@@ -392,7 +392,7 @@ Module E5KDAQ
     ''counts:需要讀出的數值
     ''regs:需讀出存放的緩衝區的地址
     <DllImport("E5KDAQ.dll", EntryPoint:="E5K_ReadModBusDiscrete")> _
-    Public Function E5K_ReadModBusDiscrete(ByVal id As Short, ByVal startaddr As Short, ByVal counts As Short, ByVal Discrete As Byte) As Short
+    Public Function E5K_ReadModBusDiscrete(ByVal id As Short, ByVal startaddr As Short, ByVal counts As Short, ByRef Discrete As Byte) As Short
     End Function
     ''為通用函數，可以讀取 DC 或線圈。
     ''id:設定模組ID 請務必對該變數傳入值（傳入值為已經開啟通道模組的ID）  
@@ -407,7 +407,7 @@ Module E5KDAQ
     Public Function E5K_SetModBusResponseDelay(ByVal delaymsec As Short) As Short
     End Function
     <DllImport("E5KDAQ.dll", EntryPoint:="E5K_CalculateCRC16")> _
-    Public Function E5K_CalculateCRC16(ByVal bData As Byte, ByVal wLen As Short, ByRef wCRC As Short) As Short
+    Public Function E5K_CalculateCRC16(ByRef bData As Byte, ByVal wLen As Short, ByRef wCRC As Short) As Short
     End Function
 
     <DllImport("E5KDAQ.dll", EntryPoint:="E5K_ReadDIOActiveLevel")> _
@@ -478,7 +478,7 @@ Module E5KDAQ
     Public Function E5K_StopDOPulse(ByVal id As Short, ByVal Dochn As Short) As Short
     End Function
     <DllImport("E5KDAQ.dll", EntryPoint:="E5K_ReadDOPulseCount")> _
-    Public Function E5K_ReadDOPulseCount(ByVal id As Short, ByVal Dochn As Short, ByVal counts As Short) As Short
+    Public Function E5K_ReadDOPulseCount(ByVal id As Short, ByVal Dochn As Short, ByRef counts As Short) As Short
     End Function
     <DllImport("E5KDAQ.dll", EntryPoint:="E5K_ReadDOPowerOnValue")> _
     Public Function E5K_ReadDOPowerOnValue(ByVal id As Short, ByRef Dopoweron As Integer) As Short
@@ -636,7 +636,7 @@ Module E5KDAQ
     Public Function COMM_Read(ByVal ComPortNumber As Short, ByRef pBuf As Byte, ByVal buflen As Short) As Short
     End Function
     <DllImport("E5KDAQ.dll", EntryPoint:="COMM_Open")> _
-    Public Function COMM_Open(ByVal ComPortNumber As Short, ByVal BaudRate As Short, ByVal Timeout As Short, ByVal rxTimeout As Short) As Short
+    Public Function COMM_Open(ByVal ComPortNumber As Short, ByVal BaudRate As Integer, ByVal Timeout As Short, ByVal rxTimeout As Short) As Short
     End Function
     <DllImport("E5KDAQ.dll", EntryPoint:="COMM_ClearRX")> _
     Public Function COMM_ClearRX(ByVal ComPortNumber As Short) As Short
