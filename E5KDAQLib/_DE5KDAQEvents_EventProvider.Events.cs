@@ -2,7 +2,7 @@ namespace E5KDAQLib
 {
     /// <summary>
     /// The events of _DE5KDAQEvents_Event, each accessor handing on to the matching add_ or remove_
-    /// method in Interop.E5KDAQLib.cs, and the finalizer that Dispose runs.
+    /// method in _DE5KDAQEvents_EventProvider.cs, and the finalizer that Dispose runs.
     /// </summary>
     internal sealed partial class _DE5KDAQEvents_EventProvider
     {
