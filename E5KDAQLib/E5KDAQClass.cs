@@ -1,4 +1,3 @@
-using System;
 using System.Runtime.CompilerServices;
 using System.Runtime.InteropServices;
 
@@ -10,8 +9,8 @@ namespace E5KDAQLib
 	/// </summary>
 	[ComImport]
 	[Guid("9A0359B1-F44A-48EA-9291-912D5A2BF5A5")]
-	[TypeLibType((short)34)]
-	[ClassInterface((short)0)]
+	[TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FControl)]
+	[ClassInterface(ClassInterfaceType.None)]
 	[ComSourceInterfaces("E5KDAQLib._DE5KDAQEvents\0\0")]
 	public class E5KDAQClass : _DE5KDAQ, E5KDAQ, _DE5KDAQEvents_Event
 	{

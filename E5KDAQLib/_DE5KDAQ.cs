@@ -1,4 +1,3 @@
-using System;
 using System.Runtime.CompilerServices;
 using System.Runtime.InteropServices;
 
@@ -9,8 +8,8 @@ namespace E5KDAQLib
 	/// carry the binding and method order does not.
 	/// </summary>
 	[ComImport]
-	[TypeLibType((short)4112)]
-	[InterfaceType((short)2)]
+	[TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
+	[InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
 	[Guid("A4BA13F4-877E-411F-A78C-173A51B9FDA7")]
 	public interface _DE5KDAQ
 	{

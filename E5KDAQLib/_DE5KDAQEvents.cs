@@ -1,4 +1,3 @@
-using System;
 using System.Runtime.CompilerServices;
 using System.Runtime.InteropServices;
 
@@ -8,8 +7,8 @@ namespace E5KDAQLib
 	/// Outgoing dispatch interface; the DispIds 1 and 2 must match the calls the control fires.
 	/// </summary>
 	[ComImport]
-	[InterfaceType((short)2)]
-	[TypeLibType((short)4096)]
+	[InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+	[TypeLibType(TypeLibTypeFlags.FDispatchable)]
 	[Guid("E7FA2BA9-F05B-4FAE-9456-96205496DFF5")]
 	public interface _DE5KDAQEvents
 	{

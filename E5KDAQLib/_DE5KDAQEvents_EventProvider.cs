@@ -14,16 +14,12 @@ namespace E5KDAQLib
 
         private void Init()
         {
-            byte[] guid = new byte[] { 
-                0xa9, 0x2b, 250, 0xe7, 0x5b, 240, 0xae, 0x4f, 
-                0x94, 0x56, 150, 0x20, 0x54, 150, 0xdf, 0xf5
-                             };
             // The interface ID of the event interface whose connection point is requested from the
             // container.
-            System.Guid riid = new System.Guid(guid);
+            System.Guid riid = typeof(_DE5KDAQEvents).GUID;
             System.Runtime.InteropServices.ComTypes.IConnectionPoint ppCP = null;
             this.m_ConnectionPointContainer.FindConnectionPoint(ref riid, out ppCP);
-            this.m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)ppCP;
+            this.m_ConnectionPoint = ppCP;
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
 
@@ -41,11 +37,9 @@ namespace E5KDAQLib
                     this.Init();
                 }
                 _DE5KDAQEvents_SinkHelper helper = new _DE5KDAQEvents_SinkHelper();
-                int pdwCookie = 0;
                 // Each handler gets its own sink helper and its own Advise cookie, which is kept
                 // so that remove can Unadvise exactly that sink.
-                this.m_ConnectionPoint.Advise(helper, out pdwCookie);
-                helper.m_dwCookie = pdwCookie;
+                this.m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                 // Combining with the helper's null delegate yields the handler itself, so the
                 // Equals check in remove matches it.
                 helper.m_OnErrorDelegate = (_DE5KDAQEvents_OnErrorEventHandler)System.Delegate.Combine(helper.m_OnErrorDelegate, handler);
@@ -107,9 +101,7 @@ namespace E5KDAQLib
                     this.Init();
                 }
                 _DE5KDAQEvents_SinkHelper helper = new _DE5KDAQEvents_SinkHelper();
-                int pdwCookie = 0;
-                this.m_ConnectionPoint.Advise(helper, out pdwCookie);
-                helper.m_dwCookie = pdwCookie;
+                this.m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                 helper.m_OnEventArrivedDelegate = (_DE5KDAQEvents_OnEventArrivedEventHandler)System.Delegate.Combine(helper.m_OnEventArrivedDelegate, handler);
                 this.m_aEventSinkHelpers.Add(helper);
             }
