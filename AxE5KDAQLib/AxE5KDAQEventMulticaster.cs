@@ -1,5 +1,4 @@
 using System.Runtime.InteropServices;
-using System.Windows.Forms;
 
 namespace AxE5KDAQLib {
     using E5KDAQLib;
@@ -19,13 +18,11 @@ namespace AxE5KDAQLib {
         /// Wraps both arguments and forwards them, with the parent as sender.
         /// </summary>
         public virtual void OnError(short errorCode, string errorMsg) {
-            _DE5KDAQEvents_OnErrorEvent _DE5KDAQEvents_OnErrorEvent = new _DE5KDAQEvents_OnErrorEvent(errorCode, errorMsg);
-            parent.RaiseOnOnError(parent, _DE5KDAQEvents_OnErrorEvent);
+            parent.RaiseOnOnError(parent, new _DE5KDAQEvents_OnErrorEvent(errorCode, errorMsg));
         }
 
         public virtual void OnEventArrived(short eventType) {
-            _DE5KDAQEvents_OnEventArrivedEvent _DE5KDAQEvents_OnEventArrivedEvent = new _DE5KDAQEvents_OnEventArrivedEvent(eventType);
-            parent.RaiseOnOnEventArrived(parent, _DE5KDAQEvents_OnEventArrivedEvent);
+            parent.RaiseOnOnEventArrived(parent, new _DE5KDAQEvents_OnEventArrivedEvent(eventType));
         }
     }
 }

@@ -1,5 +1,3 @@
-using System.Windows.Forms;
-
 namespace AxE5KDAQLib {
     /// <summary>
     /// Holds the error code and message exactly as they were passed in.

@@ -1,5 +1,3 @@
-using System.Drawing.Design;
-using System.Windows.Forms;
 namespace AxE5KDAQLib
 {
     /// <summary>
