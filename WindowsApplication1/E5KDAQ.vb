@@ -375,8 +375,7 @@ Module E5KDAQ
     ''' </summary>
     Function GetVarPtr(ByVal e As Object, ByRef hnd As GCHandle) As Integer
         hnd = GCHandle.Alloc(e, GCHandleType.Pinned)
-        Dim ptr As Integer = hnd.AddrOfPinnedObject().ToInt32()
-        Return ptr
+        Return hnd.AddrOfPinnedObject().ToInt32()
     End Function
     
     '' E5KDAQ.DLL functions 
@@ -385,7 +384,7 @@ Module E5KDAQ
     ''' A Declare without an Ansi or Unicode modifier uses Ansi, so String arguments arrive as
     ''' null-terminated single-byte text.
     ''' </summary>
-    Public Declare Function E5K_OpenModuleIP Lib "E5KDAQ.dll" (ByVal IP As [String], ByVal ConnectTimeout As Integer,  ByVal  TxTimeout As Integer,ByVal rxTimeout As Integer) As Integer
+    Public Declare Function E5K_OpenModuleIP Lib "E5KDAQ.dll" (ByVal IP As String, ByVal ConnectTimeout As Integer, ByVal TxTimeout As Integer, ByVal rxTimeout As Integer) As Integer
     Public Declare Function E5K_OpenModuleCOM Lib "E5KDAQ.dll" (ByVal devid As Integer, ByVal comport As Integer, ByVal RxTotalTimeOut As Integer, ByVal RxTimeoutInterval As Integer, ByVal BaudRate As Integer, ByVal ChksumCRC As Byte) As Integer
 
 
