@@ -4,7 +4,7 @@ using System.Runtime.InteropServices;
 namespace E5KDAQLib
 {
 	/// <summary>
-	/// Dispatch-only interface (InterfaceType 2): members are called by DispId, so those numbers
+	/// Dispatch-only interface (InterfaceIsIDispatch): members are called by DispId, so those numbers
 	/// carry the binding and method order does not.
 	/// </summary>
 	[ComImport]
